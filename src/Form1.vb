@@ -14,8 +14,8 @@ Public Class Form1
     Sub RISCOUDLFolder()
         ClientListBox.Items.Clear()
         ProgramFilesFolder = tProgramFilesFolder.Text
-        If System.IO.Directory.Exists(ProgramFilesFolder & "\Rokonet\UpLoadDownLoad") Then
-            UDLFolder = ProgramFilesFolder & "\Rokonet\UpLoadDownLoad"
+        If System.IO.Directory.Exists(System.IO.Path.Combine(ProgramFilesFolder, "Rokonet", "UpLoadDownLoad")) Then
+            UDLFolder = System.IO.Path.Combine(ProgramFilesFolder, "Rokonet", "UpLoadDownLoad")
             Dim arrStr() As String = System.IO.Directory.GetDirectories(UDLFolder)
             Dim folder As String
 
