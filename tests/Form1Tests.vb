@@ -104,9 +104,9 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub SearchListsTheVersionFolders()
-        IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "Rokonet", "UpLoadDownLoad", "6.5"))
+        Dim Older = IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "Rokonet", "UpLoadDownLoad", "6.5")).FullName
         Search(Folder)
-        Assert.Equal({IO.Path.Combine(Folder, "Rokonet", "UpLoadDownLoad", "6.5"), Version}, Window.ClientListBox.Items.Cast(Of String)().OrderBy(Function(Item) Item))
+        Assert.Equal({Older, Version}, Window.ClientListBox.Items.Cast(Of String)().OrderBy(Function(Item) Item))
         Assert.True(Window.bReadClients.Enabled)
     End Sub
 
