@@ -47,17 +47,22 @@ Public Class Form1
         Dim ds As New DataSet
         Dim CS As New OleDb.OleDbConnection(CSDB)
         CS.Open()
-        Dim cmdSelectOrders As New OleDb.OleDbCommand(strSelectOrders, CS)
-        Dim daOrders As New OleDb.OleDbDataAdapter(cmdSelectOrders)
-        daOrders.Fill(ds, ordersTable)
-        CS.Close()
+        Try
+            Dim cmdSelectOrders As New OleDb.OleDbCommand(strSelectOrders, CS)
+            Dim daOrders As New OleDb.OleDbDataAdapter(cmdSelectOrders)
+            daOrders.Fill(ds, ordersTable)
+        Finally
+            CS.Close()
+        End Try
 
         Dim dtOrders As DataTable
         dtOrders = ds.Tables(ordersTable)
         Dim row As DataRow
 
         Dim strArray(4) As String
-        ' Slot 0 stays unused. After the loop, Cnt is one more than the number of clients found.
+        ' Slot 0 stays unused, so the arrays get a slot for each row. After the loop, Cnt is one more
+        ' than the number of clients found.
+        ReDim UDLClient(dtOrders.Rows.Count), UDLClientPanelType(dtOrders.Rows.Count), UDLClientAccount(dtOrders.Rows.Count)
         Cnt = 1
 
         For Each row In dtOrders.Rows
@@ -101,10 +106,13 @@ Public Class Form1
         Dim ds As New DataSet
         Dim CS As New OleDb.OleDbConnection(CSDB)
         CS.Open()
-        Dim cmdSelectOrders As New OleDb.OleDbCommand(strSelectOrders, CS)
-        Dim daOrders As New OleDb.OleDbDataAdapter(cmdSelectOrders)
-        daOrders.Fill(ds, ordersTable)
-        CS.Close()
+        Try
+            Dim cmdSelectOrders As New OleDb.OleDbCommand(strSelectOrders, CS)
+            Dim daOrders As New OleDb.OleDbDataAdapter(cmdSelectOrders)
+            daOrders.Fill(ds, ordersTable)
+        Finally
+            CS.Close()
+        End Try
 
         Dim dtOrders As DataTable
         dtOrders = ds.Tables(ordersTable)
@@ -137,8 +145,9 @@ Public Class Form1
         If ClientListBox.SelectedItem <> "" Then
             ListClients()
             ' From here on, list items are clients, not folders, and selecting one shows its panel
-            ' type.
+            ' type. Show Clients waits for the next folder search.
             ShowingClient = 1
+            bReadClients.Enabled = False
         Else
             ShowingClient = 0 ' Flag - means we are not currently showing the selected client details
             MsgBox("Nothing selected!", MsgBoxStyle.Exclamation)
@@ -229,10 +238,13 @@ Public Class Form1
         Dim ds As New DataSet
         Dim CS As New OleDb.OleDbConnection(CSDB)
         CS.Open()
-        Dim sqlCommand As New OleDb.OleDbCommand(strSQL, CS)
-        Dim daOrders As New OleDb.OleDbDataAdapter(sqlCommand)
-        sqlCommand.ExecuteNonQuery()
-        CS.Close()
+        Try
+            Dim sqlCommand As New OleDb.OleDbCommand(strSQL, CS)
+            Dim daOrders As New OleDb.OleDbDataAdapter(sqlCommand)
+            sqlCommand.ExecuteNonQuery()
+        Finally
+            CS.Close()
+        End Try
 
         ' The cached arrays no longer match the database, so the list is emptied and the folder
         ' search must be run again.

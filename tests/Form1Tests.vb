@@ -121,6 +121,11 @@ Public Class Form1Tests
     Public Sub ShowClientsListsTheUKPanelsWithACode()
         ShowClients()
         Assert.Equal({"High Street Shop", "Mill Lane Office"}, Window.ClientListBox.Items.Cast(Of String)())
+
+        ' A client's name is no version folder to read from.
+        Window.ClientListBox.SelectedIndex = 0
+        Window.bReadClients.PerformClick()
+        Assert.Equal({"High Street Shop", "Mill Lane Office"}, Window.ClientListBox.Items.Cast(Of String)())
     End Sub
 
     <Fact>
