@@ -156,7 +156,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bListVersions.Click
+    Private Sub bListVersions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bListVersions.Click
         Panel1.Visible = False
         bReadClients.Enabled = False
         ' The list goes back to holding folders, so selections must not show panel details.
