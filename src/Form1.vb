@@ -188,14 +188,13 @@ Public Class Form1
         "Only click YES if you know what you are doing" & Chr(13) & _
         "Do you want to continue?", MsgBoxStyle.YesNo, "CRITICAL NOTICE")
 
-        ' 6 is the value of Yes.
-        If Response = 6 Then
+        If Response = MsgBoxResult.Yes Then
             Response = MsgBox("You are about to change this:" & Chr(13) & Chr(13) & _
             "Client:" & ClientListBox.SelectedItem & Chr(13) & Chr(13) & _
             "From Panel Type:" & PanelDetailsListBox1.Text & Chr(13) & Chr(13) & _
             "To Panel Type:" & comboPanelType.SelectedItem & Chr(13) & Chr(13) & Chr(13) & _
            "Please CONFIRM!", MsgBoxStyle.YesNo, "CONFIRM")
-            If Response <> 6 Then 'NO/Cancel
+            If Response <> MsgBoxResult.Yes Then 'NO/Cancel
                 MsgBox("Aborted", MsgBoxStyle.Information)
                 Exit Sub
             End If
