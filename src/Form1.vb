@@ -40,7 +40,7 @@ Public Class Form1
         'open MDB and list out what we want to find
         Dim strSelectOrders As String
 
-        Dim CSDB, CSSQL As String
+        Dim CSDB As String
         Dim ordersTable As String = "TClients"
         strSelectOrders = "SELECT * FROM " & ordersTable
         CSDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & UDLFolder & "\orbit.mdb"
@@ -99,7 +99,7 @@ Public Class Form1
         'open MDB and list out what we want to find
         Dim strSelectOrders As String
 
-        Dim CSDB, CSSQL As String
+        Dim CSDB As String
         Dim ordersTable As String = "TPanelTypes"
         strSelectOrders = "SELECT * FROM " & ordersTable
         CSDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & UDLFolder & "\orbit.mdb"
@@ -234,12 +234,10 @@ Public Class Form1
 
         Dim CSDB As String
         CSDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & UDLFolder & "\orbit.mdb"
-        Dim ds As New DataSet
         Dim CS As New OleDb.OleDbConnection(CSDB)
         CS.Open()
         Try
             Dim sqlCommand As New OleDb.OleDbCommand(strSQL, CS)
-            Dim daOrders As New OleDb.OleDbDataAdapter(sqlCommand)
             sqlCommand.ExecuteNonQuery()
         Finally
             CS.Close()
