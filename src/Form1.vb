@@ -38,34 +38,34 @@ Public Class Form1
         ProgramFilesFolder = tProgramFilesFolder.Text
 
         'open MDB and list out what we want to find
-        Dim strSelectOrders As String
+        Dim strSelectClients As String
 
         Dim CSDB As String
-        Dim ordersTable As String = "TClients"
-        strSelectOrders = "SELECT * FROM " & ordersTable
+        Dim clientsTable As String = "TClients"
+        strSelectClients = "SELECT * FROM " & clientsTable
         CSDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & UDLFolder & "\orbit.mdb"
         Dim ds As New DataSet
         Dim CS As New OleDb.OleDbConnection(CSDB)
         CS.Open()
         Try
-            Dim cmdSelectOrders As New OleDb.OleDbCommand(strSelectOrders, CS)
-            Dim daOrders As New OleDb.OleDbDataAdapter(cmdSelectOrders)
-            daOrders.Fill(ds, ordersTable)
+            Dim cmdSelectClients As New OleDb.OleDbCommand(strSelectClients, CS)
+            Dim daClients As New OleDb.OleDbDataAdapter(cmdSelectClients)
+            daClients.Fill(ds, clientsTable)
         Finally
             CS.Close()
         End Try
 
-        Dim dtOrders As DataTable
-        dtOrders = ds.Tables(ordersTable)
+        Dim dtClients As DataTable
+        dtClients = ds.Tables(clientsTable)
         Dim row As DataRow
 
         Dim strArray(4) As String
         ' Slot 0 stays unused, so the arrays get a slot for each row. After the loop, Cnt is one more
         ' than the number of clients found.
-        ReDim UDLClient(dtOrders.Rows.Count), UDLClientPanelType(dtOrders.Rows.Count), UDLClientAccount(dtOrders.Rows.Count)
+        ReDim UDLClient(dtClients.Rows.Count), UDLClientPanelType(dtClients.Rows.Count), UDLClientAccount(dtClients.Rows.Count)
         Cnt = 1
 
-        For Each row In dtOrders.Rows
+        For Each row In dtClients.Rows
             strArray(0) = CStr(row(0))
             strArray(1) = CStr(row(1))
             strArray(2) = CStr(row(2))
@@ -97,31 +97,31 @@ Public Class Form1
     Sub GetPanelVersions()
 
         'open MDB and list out what we want to find
-        Dim strSelectOrders As String
+        Dim strSelectPanelTypes As String
 
         Dim CSDB As String
-        Dim ordersTable As String = "TPanelTypes"
-        strSelectOrders = "SELECT * FROM " & ordersTable
+        Dim panelTypesTable As String = "TPanelTypes"
+        strSelectPanelTypes = "SELECT * FROM " & panelTypesTable
         CSDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & UDLFolder & "\orbit.mdb"
         Dim ds As New DataSet
         Dim CS As New OleDb.OleDbConnection(CSDB)
         CS.Open()
         Try
-            Dim cmdSelectOrders As New OleDb.OleDbCommand(strSelectOrders, CS)
-            Dim daOrders As New OleDb.OleDbDataAdapter(cmdSelectOrders)
-            daOrders.Fill(ds, ordersTable)
+            Dim cmdSelectPanelTypes As New OleDb.OleDbCommand(strSelectPanelTypes, CS)
+            Dim daPanelTypes As New OleDb.OleDbDataAdapter(cmdSelectPanelTypes)
+            daPanelTypes.Fill(ds, panelTypesTable)
         Finally
             CS.Close()
         End Try
 
-        Dim dtOrders As DataTable
-        dtOrders = ds.Tables(ordersTable)
+        Dim dtPanelTypes As DataTable
+        dtPanelTypes = ds.Tables(panelTypesTable)
         Dim row As DataRow
 
 
         Cnt = 1
 
-        For Each row In dtOrders.Rows
+        For Each row In dtPanelTypes.Rows
 
             PanelTypeNumber(Cnt) = CStr(row(0))
             PanelTypeName(Cnt) = CStr(row(1))
