@@ -29,7 +29,7 @@ Partial Class Form1
         Me.bListVersions = New System.Windows.Forms.Button
         Me.Label1 = New System.Windows.Forms.Label
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.PanelDetailsListBox1 = New System.Windows.Forms.Label
+        Me.PanelDetailsLabel = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
         Me.comboPanelType = New System.Windows.Forms.ComboBox
         Me.bChangePanelType = New System.Windows.Forms.Button
@@ -83,7 +83,7 @@ Partial Class Form1
         'Panel1
         '
         Me.Panel1.BackColor = System.Drawing.Color.Red
-        Me.Panel1.Controls.Add(Me.PanelDetailsListBox1)
+        Me.Panel1.Controls.Add(Me.PanelDetailsLabel)
         Me.Panel1.Controls.Add(Me.Label1)
         Me.Panel1.Controls.Add(Me.Label2)
         Me.Panel1.Controls.Add(Me.comboPanelType)
@@ -94,15 +94,15 @@ Partial Class Form1
         Me.Panel1.TabIndex = 6
         Me.Panel1.Visible = False
         '
-        'PanelDetailsListBox1
+        'PanelDetailsLabel
         '
-        Me.PanelDetailsListBox1.BackColor = System.Drawing.Color.Yellow
-        Me.PanelDetailsListBox1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.PanelDetailsListBox1.Font = New System.Drawing.Font("Calibri", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.PanelDetailsListBox1.Location = New System.Drawing.Point(92, 26)
-        Me.PanelDetailsListBox1.Name = "PanelDetailsListBox1"
-        Me.PanelDetailsListBox1.Size = New System.Drawing.Size(153, 32)
-        Me.PanelDetailsListBox1.TabIndex = 7
+        Me.PanelDetailsLabel.BackColor = System.Drawing.Color.Yellow
+        Me.PanelDetailsLabel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.PanelDetailsLabel.Font = New System.Drawing.Font("Calibri", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PanelDetailsLabel.Location = New System.Drawing.Point(92, 26)
+        Me.PanelDetailsLabel.Name = "PanelDetailsLabel"
+        Me.PanelDetailsLabel.Size = New System.Drawing.Size(153, 32)
+        Me.PanelDetailsLabel.TabIndex = 7
         '
         'Label2
         '
@@ -217,7 +217,7 @@ Partial Class Form1
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents comboPanelType As System.Windows.Forms.ComboBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents PanelDetailsListBox1 As System.Windows.Forms.Label
+    Friend WithEvents PanelDetailsLabel As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents bWho As System.Windows.Forms.Button
     Friend WithEvents tProgramFilesFolder As System.Windows.Forms.TextBox

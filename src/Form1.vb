@@ -168,8 +168,8 @@ Public Class Form1
 
     Private Sub ClientListBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClientListBox.SelectedIndexChanged
         If (ShowingClient = 1) Then
-            PanelDetailsListBox1.ForeColor = Color.Red
-            PanelDetailsListBox1.Text = PanelTypeName(UDLClientPanelType(ClientListBox.SelectedIndex + 1))
+            PanelDetailsLabel.ForeColor = Color.Red
+            PanelDetailsLabel.Text = PanelTypeName(UDLClientPanelType(ClientListBox.SelectedIndex + 1))
             ' Timer1 turns the text back to black after 200 ms, giving a brief red flash.
             Timer1.Enabled = True
             Panel1.Visible = True
@@ -191,7 +191,7 @@ Public Class Form1
         If Response = MsgBoxResult.Yes Then
             Response = MsgBox("You are about to change this:" & Chr(13) & Chr(13) & _
             "Client:" & ClientListBox.SelectedItem & Chr(13) & Chr(13) & _
-            "From Panel Type:" & PanelDetailsListBox1.Text & Chr(13) & Chr(13) & _
+            "From Panel Type:" & PanelDetailsLabel.Text & Chr(13) & Chr(13) & _
             "To Panel Type:" & comboPanelType.SelectedItem & Chr(13) & Chr(13) & Chr(13) & _
            "Please CONFIRM!", MsgBoxStyle.YesNo, "CONFIRM")
             If Response <> MsgBoxResult.Yes Then 'NO/Cancel
@@ -206,7 +206,7 @@ Public Class Form1
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        PanelDetailsListBox1.ForeColor = Color.Black
+        PanelDetailsLabel.ForeColor = Color.Black
         Timer1.Enabled = False
     End Sub
 

@@ -143,9 +143,9 @@ Public Class Form1Tests
         ShowClients()
         Window.ClientListBox.SelectedIndex = 0
         Assert.True(Window.Panel1.Visible)
-        Assert.Equal("ProSYS128 UK V6", Window.PanelDetailsListBox1.Text)
+        Assert.Equal("ProSYS128 UK V6", Window.PanelDetailsLabel.Text)
         Window.ClientListBox.SelectedIndex = 1
-        Assert.Equal("ProSYS128 UK V8", Window.PanelDetailsListBox1.Text)
+        Assert.Equal("ProSYS128 UK V8", Window.PanelDetailsLabel.Text)
     End Sub
 
     <Fact>
